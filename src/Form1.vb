@@ -6,7 +6,7 @@ Public Class Form1
 
     Private Function Serverping()
         ' Timeout is in milliseconds; the call blocks the UI for up to one second.
-        If My.Computer.Network.Ping("203.0.113.10", 1000) = True Then
+        If My.Computer.Network.Ping(My.Settings.Server, 1000) = True Then
             Return True
         Else
             Return False

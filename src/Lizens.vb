@@ -12,7 +12,7 @@ Public Class Lizens
             MkDir("C:/Server_Manager")
         End If
         Try
-        Dim quelldatei3 As String = "https://downloads.example/Server_Installer/master/EULA.txt"
+        Dim quelldatei3 As String = My.Settings.EULA
         Dim zieldatei3 As String = "C:/Server_Manager\" & "EULA.txt"
         w9.DownloadFileAsync(New Uri(quelldatei3), zieldatei3)
         Catch
@@ -33,7 +33,7 @@ Public Class Lizens
             End Try
         Catch ex As Exception
             ListBox1.Items.Add("Lies dir die EULA Durch:")
-            ListBox1.Items.Add("https://downloads.example/Server_Installer/master/EULA.txt")
+            ListBox1.Items.Add(My.Settings.EULA)
         End Try
     End Sub
 

@@ -186,7 +186,7 @@ Public Class Herunterladen
             My.Application.Log.WriteEntry("Erstelle Ordner " & "C:\Server_Manager\Server_Jar_Data\", TraceEventType.Information, 1)
         End If
         Try
-            Dim dwnld As String = "https://raw.githubusercontent.com/ZenneVan/Server_Installer/master/Forge_Versionen.txt"
+            Dim dwnld As String = My.Settings.Datenserver & "Forge_Versionen.txt"
             Dim svdto As String = "C:/Server_Manager" & "\Versionen\" & "Forge_Versionen.txt"
             wx.DownloadFileAsync(New Uri(dwnld), svdto)
             My.Application.Log.WriteEntry("Download auftrag an: " & dwnld, TraceEventType.Information, 1)
@@ -196,7 +196,7 @@ Public Class Herunterladen
 
         End Try
         Try
-            Dim dwnld As String = "https://raw.githubusercontent.com/ZenneVan/Server_Installer/master/MinecraftServer_Versionen.txt"
+            Dim dwnld As String = My.Settings.Datenserver & "MinecraftServer_Versionen.txt"
             Dim svdto As String = "C:/Server_Manager" & "\Versionen\" & "MinecraftServer_Versionen.txt"
             w1.DownloadFileAsync(New Uri(dwnld), svdto)
             My.Application.Log.WriteEntry("Download auftrag an: " & dwnld, TraceEventType.Information, 1)
@@ -205,7 +205,7 @@ Public Class Herunterladen
         Catch
         End Try
         Try
-            Dim dwnld As String = "https://raw.githubusercontent.com/ZenneVan/Server_Installer/master/Spigot_Versionen.txt"
+            Dim dwnld As String = My.Settings.Datenserver & "Spigot_Versionen.txt"
             Dim svdto As String = "C:/Server_Manager" & "\Versionen\" & "Spigot_Versionen.txt"
             w2.DownloadFileAsync(New Uri(dwnld), svdto)
             My.Application.Log.WriteEntry("Download auftrag an: " & dwnld, TraceEventType.Information, 1)
@@ -271,7 +271,7 @@ Public Class Herunterladen
             Do
                 Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Spigot_Versionen.txt")
                 Dim I As String = RegelSpigot(Zähler2)
-                Dim dwnld As String = "https://raw.githubusercontent.com/ZenneVan/Server_Installer/master/Server_Jar_Data/" & "spigot-" & I & ".jar"
+                Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "spigot-" & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data\" & "spigot-" & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
                     Fortschritt(ProgressBar1.Value + 1, "Installiere Off.Packet: " & "spigot-" & I & ".data")
@@ -300,7 +300,7 @@ Public Class Herunterladen
             Do
                 Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Forge_Versionen.txt")
                 Dim I As String = RegelSpigot(Zähler2)
-                Dim dwnld As String = "https://raw.githubusercontent.com/ZenneVan/Server_Installer/master/Server_Jar_Data/" & "forge-" & I & ".jar"
+                Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "forge-" & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data\" & "Forge-" & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
                     Fortschritt(ProgressBar1.Value + 1, "Installiere Off.Packet: " & "Forge-" & I & ".data")
@@ -328,7 +328,7 @@ Public Class Herunterladen
             Do
                 Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "MinecraftServer_Versionen.txt")
                 Dim I As String = RegelSpigot(Zähler2)
-                Dim dwnld As String = "https://raw.githubusercontent.com/ZenneVan/Server_Installer/master/Server_Jar_Data/" & "minecraft_server." & I & ".jar"
+                Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "minecraft_server." & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data\" & "minecraft_server." & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
                     Fortschritt(ProgressBar1.Value + 1, "Installiere Off.Packet: " & "Vanilla-" & I & ".data")
@@ -352,7 +352,7 @@ Public Class Herunterladen
             My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & My.Settings.Format & ""
             My.Application.Log.DefaultFileLogWriter.AutoFlush = True
             My.Application.Log.WriteEntry("Empfange daten vom Server", TraceEventType.Information, 1)
-            Dim downlad As String = "https://zennevan.lima-city.de/" & ZielOrdner & "" & "/" & "reguierd.REQ"
+            Dim downlad As String = My.Settings.Downloadserver & ZielOrdner & "" & "/" & "reguierd.REQ"
             Dim SaveTo As String = "C:/Server_Manager/" & "reguierd.REQ"
             wx.DownloadFileAsync(New Uri(downlad), SaveTo)
             Do While wx.IsBusy = True
@@ -381,7 +381,7 @@ Public Class Herunterladen
             My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & My.Settings.Format & ""
             My.Application.Log.DefaultFileLogWriter.AutoFlush = True
             My.Application.Log.WriteEntry("Empfange daten aus der SetupStructur", TraceEventType.Information, 1)
-            Dim downlad As String = "https://zennevan.lima-city.de/" & ZielOrdner & "" & "/" & "Setup.Structur"
+            Dim downlad As String = My.Settings.Downloadserver & ZielOrdner & "" & "/" & "Setup.Structur"
             Dim SaveTo As String = "C:/Server_Manager/" & "Setup.Structur"
             wx.DownloadFileAsync(New Uri(downlad), SaveTo)
             Do While wx.IsBusy = True
@@ -409,7 +409,7 @@ Public Class Herunterladen
             My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & My.Settings.Format & ""
             My.Application.Log.DefaultFileLogWriter.AutoFlush = True
             My.Application.Log.WriteEntry("Starte Task= Herunterladen der Hauptkomponenten", TraceEventType.Start, 1)
-            Dim downlad As String = "https://zennevan.lima-city.de/" & ZielOrdner & "" & "/" & "reguierd.REQ"
+            Dim downlad As String = My.Settings.Downloadserver & ZielOrdner & "" & "/" & "reguierd.REQ"
             Dim SaveTo As String = "C:/Server_Manager/" & "reguierd.REQ"
             wx.DownloadFileAsync(New Uri(downlad), SaveTo)
             Do While wx.IsBusy = True
@@ -419,7 +419,7 @@ Public Class Herunterladen
                 Dim Zähler As Integer = 0
                 Do
 
-                    downlad = "https://zennevan.lima-city.de/" & ZielOrdner & "" & "/" & RegelNummer(Zähler) & ""
+                    downlad = My.Settings.Downloadserver & ZielOrdner & "" & "/" & RegelNummer(Zähler) & ""
                     SaveTo = "C:/Server_Manager/" & RegelNummer(Zähler) & ""
                     If IstImOrdner("C:/Server_Manager", SaveTo) Then
                         wx.DownloadFileAsync(New Uri(downlad), SaveTo)
@@ -480,7 +480,7 @@ Public Class Herunterladen
 
                             End Try
 
-                            Dim downlad As String = "https://zennevan.lima-city.de/" & ZielOrdner & "" & "/Setup daten/" & URLDATEI
+                            Dim downlad As String = My.Settings.Downloadserver & ZielOrdner & "" & "/Setup daten/" & URLDATEI
                             wx.DownloadFileAsync(New Uri(downlad), SaveTo)
 
                             My.Application.Log.WriteEntry("Download Auftrag an Weblient gegeben: " & Zeile & "", TraceEventType.Information, 2)
@@ -577,7 +577,7 @@ Public Class Herunterladen
             Dim überprüfenUltieof As Boolean = False
             Dim überprüfuenminstand As Integer = 0
             ZielOrdner = "0"
-            Dim dwnld As String = "https://zennevan.lima-city.de/Versions.txt"
+            Dim dwnld As String = My.Settings.Downloadserver & "Versions.txt"
             Dim svdto As String = "C:/Server_Manager/Vs.sm_man"
             wx.DownloadFileAsync(New Uri(dwnld), svdto)
 
