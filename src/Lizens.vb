@@ -14,11 +14,11 @@ Public Class Lizens
         Try
         Dim quelldatei3 As String = My.Settings.EULA
         Dim zieldatei3 As String = "C:/Server_Manager\" & "EULA.txt"
-        w9.DownloadFileAsync(New Uri(quelldatei3), zieldatei3)
+        w9.DownloadFile(New Uri(quelldatei3), zieldatei3)
         Catch
         End Try
-        ' Waits until the asynchronous download has ended, so the file is read only after it is
-        ' written. If it cannot be read, the outer Catch shows the download address instead.
+        ' The download has ended here, so the file is read only after it is written. If it cannot
+        ' be read, the outer Catch shows the download address instead.
         Do
         Loop Until w9.IsBusy = False
         Try

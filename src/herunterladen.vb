@@ -579,7 +579,7 @@ Public Class Herunterladen
             ZielOrdner = "0"
             Dim dwnld As String = My.Settings.Downloadserver & "Versions.txt"
             Dim svdto As String = "C:/Server_Manager/Vs.sm_man"
-            wx.DownloadFileAsync(New Uri(dwnld), svdto)
+            wx.DownloadFile(New Uri(dwnld), svdto)
 
             Do While wx.IsBusy = True
             Loop
