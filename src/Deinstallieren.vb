@@ -1,7 +1,7 @@
 Public Class deinstallieren
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If RadioButton1.Checked = True Then
-            Application.Exit()
+            End
         Else
             'Bestätigung
             If MsgBox("Willst du das Programm wirklich deinstallieren?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Deinstallieren") = MsgBoxResult.Yes Then

@@ -113,9 +113,9 @@ Public Class Herunterladen
 
         Try
             Dim di As New IO.DirectoryInfo("C:/Server_Manager/Server_Jar_Data")
-            Dim diar1 As IO.DirectoryInfo() = di.GetDirectories
+            Dim diar1 As IO.FileInfo() = di.GetFiles
 
-            For Each dra As IO.DirectoryInfo In diar1
+            For Each dra As IO.FileInfo In diar1
                 Dim FileSize As String = My.Computer.FileSystem.GetFileInfo(dra.FullName).Length
                 If FileSize = 0 Then
                     FehlerCounter = FehlerCounter + 1
@@ -177,13 +177,13 @@ Public Class Herunterladen
     Public Sub versionen()
         My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & My.Settings.Format & ""
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
-        If My.Computer.FileSystem.DirectoryExists("C:\Server_Manager\Versionen") = False Then
-            MkDir("C:\Server_Manager\Versionen")
-            My.Application.Log.WriteEntry("Erstelle Ordner " & "C:\Server_Manager\Versionen", TraceEventType.Information, 1)
+        If My.Computer.FileSystem.DirectoryExists("C:/Server_Manager/Versionen") = False Then
+            MkDir("C:/Server_Manager/Versionen")
+            My.Application.Log.WriteEntry("Erstelle Ordner " & "C:/Server_Manager/Versionen", TraceEventType.Information, 1)
         End If
-        If My.Computer.FileSystem.DirectoryExists("C:\Server_Manager\Server_Jar_Data\") = False Then
-            MkDir("C:\Server_Manager\Server_Jar_Data\")
-            My.Application.Log.WriteEntry("Erstelle Ordner " & "C:\Server_Manager\Server_Jar_Data\", TraceEventType.Information, 1)
+        If My.Computer.FileSystem.DirectoryExists("C:/Server_Manager/Server_Jar_Data/") = False Then
+            MkDir("C:/Server_Manager/Server_Jar_Data/")
+            My.Application.Log.WriteEntry("Erstelle Ordner " & "C:/Server_Manager/Server_Jar_Data/", TraceEventType.Information, 1)
         End If
         Try
             Dim dwnld As String = My.Settings.Datenserver & "Forge_Versionen.txt"
@@ -272,7 +272,7 @@ Public Class Herunterladen
                 Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Spigot_Versionen.txt")
                 Dim I As String = RegelSpigot(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "spigot-" & I & ".jar"
-                Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data\" & "spigot-" & I & ".jar"
+                Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "spigot-" & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
                     Fortschritt(ProgressBar1.Value + 1, "Installiere Off.Packet: " & "spigot-" & I & ".data")
                     My.Application.Log.WriteEntry("Erfolgreich Download auftrag in WebClient wx! ", TraceEventType.Information, 1)
@@ -301,7 +301,7 @@ Public Class Herunterladen
                 Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Forge_Versionen.txt")
                 Dim I As String = RegelSpigot(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "forge-" & I & ".jar"
-                Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data\" & "Forge-" & I & ".jar"
+                Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "forge-" & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
                     Fortschritt(ProgressBar1.Value + 1, "Installiere Off.Packet: " & "Forge-" & I & ".data")
                     My.Application.Log.WriteEntry("Erfolgreich Download auftrag in WebClient wx! ", TraceEventType.Information, 1)
@@ -329,7 +329,7 @@ Public Class Herunterladen
                 Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "MinecraftServer_Versionen.txt")
                 Dim I As String = RegelSpigot(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "minecraft_server." & I & ".jar"
-                Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data\" & "minecraft_server." & I & ".jar"
+                Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "minecraft_server." & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
                     Fortschritt(ProgressBar1.Value + 1, "Installiere Off.Packet: " & "Vanilla-" & I & ".data")
                     wx.DownloadFileAsync(New Uri(dwnld), svdto)
@@ -386,7 +386,7 @@ Public Class Herunterladen
             wx.DownloadFileAsync(New Uri(downlad), SaveTo)
             Do While wx.IsBusy = True
             Loop
-            Dim RegelNummer() As String = System.IO.File.ReadAllLines("C:/Server_manager/Setup.Structur")
+            Dim RegelNummer() As String = System.IO.File.ReadAllLines("C:/Server_Manager/Setup.Structur")
             Dim Zeile As String
             Try
                 Dim Zähler As Long = 0
@@ -448,12 +448,12 @@ Public Class Herunterladen
         My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & Deamon & ""
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
         Try
-            If My.Computer.FileSystem.FileExists("C:/Server_manager/Setup.Structur") = False Then
+            If My.Computer.FileSystem.FileExists("C:/Server_Manager/Setup.Structur") = False Then
                 My.Application.Log.WriteEntry("Setup.Structur File fehlt!", TraceEventType.Error, 2)
                 Fehler("Kritischer Fehler! Setupdaten Struktur datei nicht gefunden! Benachrichte einen Administrator", "Herunterladen der Setupdaten", "Setupdaten Struktur datei nicht gefunden")
             End If
 
-            Dim RegelNummer() As String = System.IO.File.ReadAllLines("C:/Server_manager/Setup.Structur")
+            Dim RegelNummer() As String = System.IO.File.ReadAllLines("C:/Server_Manager/Setup.Structur")
             If My.Computer.FileSystem.DirectoryExists("C:/Server_Manager/Setup daten") = False Then
                 MkDir("C:/Server_Manager/Setup daten")
             End If
@@ -488,7 +488,7 @@ Public Class Herunterladen
 
                             Do While wx.IsBusy = True
                             Loop
-                            Me.Refresh()
+                            Invoke(New MethodInvoker(AddressOf Refresh))
                             System.Threading.Thread.Sleep(100)
                         Else
                             My.Application.Log.WriteEntry("Ungültiger Dateiname in Zeile " & Zähler & " übersprungen: " & Zeile & "", TraceEventType.Warning, 2)
@@ -515,10 +515,10 @@ Public Class Herunterladen
         Try
             Dim RegelAP() As String = IO.File.ReadAllLines("C:\Server_Manager\Application.Properties")
 
-            Dim dateiLänge As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager\Server_Manager.exe").Length
-            Dim Erstellzeit As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager\Server_Manager.exe").CreationTime
-            Dim Dateiname As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager\Server_Manager.exe").Name
-            Dim DateiAttribute As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager\Server_Manager.exe").Attributes
+            Dim dateiLänge As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager/Server_Manager.exe").Length
+            Dim Erstellzeit As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager/Server_Manager.exe").CreationTime
+            Dim Dateiname As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager/Server_Manager.exe").Name
+            Dim DateiAttribute As String = My.Computer.FileSystem.GetFileInfo("C:/Server_Manager/Server_Manager.exe").Attributes
             My.Application.Log.WriteEntry("Schlüssel Zeile1 : " & RegelAP(0), TraceEventType.Information, 3)
             My.Application.Log.WriteEntry("Schlüssel Zeile2 : " & RegelAP(1), TraceEventType.Information, 3)
             My.Application.Log.WriteEntry("Schlüssel Zeile3 : " & RegelAP(2), TraceEventType.Information, 3)
@@ -527,7 +527,7 @@ Public Class Herunterladen
                 System.Threading.Thread.Sleep(100)
                 Dim Antwort As MsgBoxResult = MsgBox("                                     Schlüsseldatei Falsch!!   " & vbNewLine & vbNewLine & "Der Programmschlüssel des Updates ist falsch! Die Schlüsseldatei dient zur absicherung des Programmes vor Veröfföffentlichung durch nicht autorisierte Herausgeber!" & vbNewLine & " Dieses Problem kann aus folgenden gründen auftreten: " & vbNewLine & " 1. Wenn dem Administrator beim richtigen freischalten des Updates ein Fehler Unterlaufen ist." & vbNewLine & "2. Ein nicht autorisierter Dritter hat ein Update hochgeladen ohne die richtige schlüsseldatei! (Das Programm könnte von der dritten person infiziert worden sein!) " & vbNewLine & "       " & vbNewLine & "                             Willst du das Update trotzdem weiter fortführen?", vbYesNo + vbCritical + vbQuestion, "Schlüsseldatei Falsch")
                 If Antwort = MsgBoxResult.No Then
-                    Application.Exit()
+                    End
                     Exit Sub
                 End If
             Else
@@ -545,6 +545,11 @@ Public Class Herunterladen
         Application.Run(Externdw)
     End Sub
     Public Sub Fortschritt(ByVal e As Integer, Status As String)
+        ' The install tasks call this from pool threads; the page is updated on its own thread.
+        If InvokeRequired Then
+            Invoke(New Action(Of Integer, String)(AddressOf Fortschritt), e, Status)
+            Return
+        End If
 
         If e > ProgressBar1.Maximum Then
             ProgressBar1.Value = ProgressBar1.Maximum
@@ -674,6 +679,11 @@ Public Class Herunterladen
     Private Sub wx_UploadProgressChanged(sender As Object, e As UploadProgressChangedEventArgs) Handles wx.UploadProgressChanged
     End Sub
     Private Async Sub wx_DownloadProgressChanged(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs) Handles wx.DownloadProgressChanged
+        ' The downloads run on pool threads, which raise this event; the page is updated on its own.
+        If InvokeRequired Then
+            BeginInvoke(New DownloadProgressChangedEventHandler(AddressOf wx_DownloadProgressChanged), sender, e)
+            Return
+        End If
         Label7.Text = "Installieren Status des Processes: "
         ProgressBar2.Value = e.ProgressPercentage
         Label6.Text = Me.ProgressBar2.Value.ToString + "%"
