@@ -16,6 +16,8 @@ Public Class Lizens
         Dim zieldatei3 As String = "C:/Server_Manager\" & "EULA.txt"
         w9.DownloadFile(New Uri(quelldatei3), zieldatei3)
         Catch
+            ' Mono leaves the empty file of a failed download behind; without it the fallback shows.
+            IO.File.Delete("C:/Server_Manager/EULA.txt")
         End Try
         ' The download has ended here, so the file is read only after it is written. If it cannot
         ' be read, the outer Catch shows the download address instead.
