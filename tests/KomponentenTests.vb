@@ -2,9 +2,23 @@ Imports Microsoft.Win32
 
 ' Komponenten reads the .NET Framework release from the registry (Mono keeps its own registry files).
 Public Class KomponentenTests
-    Private Shared Function Zeige(release As Integer) As Komponenten
+    Implements IDisposable
+
+    Public Sub New()
+        NeuerLauf()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Seiten.Version = Nothing
+    End Sub
+
+    Private Shared Function Zeige(release As Integer?) As Komponenten
         Using key = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32).CreateSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\")
-            key.SetValue("Release", release)
+            If release.HasValue Then
+                key.SetValue("Release", release.Value)
+            Else
+                key.DeleteValue("Release", False)
+            End If
         End Using
         Dim seite As New Komponenten()
         seite.Show()
@@ -20,12 +34,44 @@ Public Class KomponentenTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub Unter46IstDieOptionVorgewaehlt()
-        Using seite = Zeige(379893)
-            Assert.Equal("Du besitzt:Version: 4.5.2 or later", seite.Label3.Text)
+    <Theory>
+    <InlineData(379893, "Du besitzt:Version: 4.5.2 or later")>
+    <InlineData(Nothing, "Du besitzt:keine oder unter Version 4.5.")>
+    Public Sub Unter46IstDieOptionVorgewaehlt(release As Integer?, text As String)
+        Using seite = Zeige(release)
+            Assert.Equal(text, seite.Label3.Text)
             Assert.True(seite.CheckBox3.Checked)
             Assert.True(seite.CheckBox3.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DieSchwellenGeltenAbIhremReleaseWert()
+        Dim pruefe = GetType(Komponenten).GetMethod("CheckFor45DotVersion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim faelle = {(393295, "4.6 or later"), (393294, "4.5.2 or later"), (379893, "4.5.2 or later"), (379892, "4.5.1 or later"),
+                      (378675, "4.5.1 or later"), (378674, "4.5 or later"), (378389, "4.5 or later"), (378388, "No 4.5 or later version detected")}
+        For Each fall In faelle
+            Assert.Equal(fall.Item2, pruefe.Invoke(Nothing, New Object() {fall.Item1}))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DieFragezeichenZeigenIhreHilfe()
+        Using seite = Zeige(394802)
+            For Each label In {seite.Label4, seite.Label5}
+                Dim hilfe = Antworte("Informationen Offlinepacket", "OK links")
+                label.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(label, New Object() {EventArgs.Empty})
+                Assert.True(hilfe.Result, label.Name)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WeiterFuehrtMitProgrammZurVersionsauswahl()
+        Using seite = Zeige(394802)
+            seite.CheckBox1.Checked = True
+            seite.Button1.PerformClick()
+            Assert.True(Seiten.Version.Visible)
         End Using
     End Sub
 End Class

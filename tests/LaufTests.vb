@@ -1,0 +1,151 @@
+Imports System.IO
+Imports Microsoft.Win32
+
+' The jobs that end the program, run as the built program in a child process.
+Public Class LaufTests
+    Private Shared Sub SetzeRelease(release As Integer)
+        Using key = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32).CreateSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\")
+            key.SetValue("Release", release)
+        End Using
+    End Sub
+
+    Private Shared Sub Befehl(befehl As String)
+        Process.Start(New ProcessStartInfo("sh", "-c """ & befehl & """") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    ' Welcome, licence (accepted) and Auswahl, each with "Weiter".
+    Private Shared Sub BisKomponenten(programm As Programm)
+        programm.Klick(789, 560, 4000)
+        programm.Klick(197, 490, 500)
+        programm.Klick(780, 560, 3000)
+        programm.Klick(780, 559, 3000)
+    End Sub
+
+    <Fact>
+    Public Sub InstalliertProgrammOfflinepaketUndNetOptionBisFertig()
+        SetzeRelease(379893)
+        Using programm As New Programm()
+            BisKomponenten(programm)
+            programm.Klick(441, 349, 500)
+            programm.Klick(788, 557, 3000)
+            programm.Klick(780, 559, 1500)
+            programm.Klick(213, 572, 0)
+            Assert.True(Klicke("Schl.*sseldatei Falsch", "Ja", 60))
+            Assert.True(Klicke("^FEhler$", "OK", 60))
+            Threading.Thread.Sleep(2000)
+            programm.Klick(780, 559, 0)
+            Assert.True(programm.Beendet(15))
+            Assert.Equal("Platzhalter fuer Server_Manager.exe, Version 2" & vbLf, File.ReadAllText(programm.Datei("Server_Manager.exe")))
+            Assert.Equal("Logo der Version 2" & vbLf, File.ReadAllText(programm.Datei("Setup daten/Bilder/Logo.txt")))
+            Assert.Equal(3, Directory.GetFiles(programm.Datei("Versionen")).Length)
+            Assert.Equal(7, Directory.GetFiles(programm.Datei("Server_Jar_Data")).Count(Function(jar) New FileInfo(jar).Length > 0))
+            Dim log = LogText(programm.Ordner)
+            Assert.Contains("Fehler gefunden 0", log)
+            Assert.Contains("Installation abgeschlossen", log)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GewaehlteVersionUndNeinBeimSchluesselBeendet()
+        SetzeRelease(394802)
+        Using programm As New Programm()
+            BisKomponenten(programm)
+            programm.Klick(788, 557, 3000)
+            programm.Klick(392, 482, 500)
+            programm.Klick(400, 295, 500)
+            programm.Klick(780, 559, 0)
+            Assert.True(Klicke("Schl.*sseldatei Falsch", "Nein", 60))
+            Assert.True(programm.Beendet(15))
+            Assert.Equal("Platzhalter fuer Server_Manager.exe, Version 1" & vbLf, File.ReadAllText(programm.Datei("Server_Manager.exe")))
+            Assert.DoesNotContain("Installation abgeschlossen", LogText(programm.Ordner))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OhneVersionZeigtFehlerUndDannExterndw()
+        SetzeRelease(394802)
+        Dim served = NeuerOrdner()
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(Projekt, "stubs", "server"), served)
+        File.WriteAllText(Path.Combine(served, "Versions.txt"), "")
+        Using programm As New Programm(served)
+            BisKomponenten(programm)
+            programm.Klick(441, 310, 500)
+            programm.Klick(788, 557, 0)
+            Assert.True(Klicke("Fehler beim Updaten", "OK", 30))
+            Threading.Thread.Sleep(2000)
+            programm.Klick(769, 557)
+            Assert.Contains("Server_Manager_Installer.Externdw.Button1_Click", programm.Ausgabe())
+            Assert.False(File.Exists(programm.Datei("reguierd.REQ")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnerreichbarerServerZeigtExterndwDerDieAdresseOeffnet()
+        Befehl("ip netns add installer-test && ip netns exec installer-test ip link set lo up && ip netns exec installer-test sysctl -q -w net.ipv4.icmp_echo_ignore_all=1")
+        Try
+            Using programm As New Programm(netns:="installer-test")
+                programm.Klick(789, 560, 4000)
+                programm.Klick(522, 355, 500)
+                programm.Klick(769, 557)
+                Assert.Contains("System.Diagnostics.Process.Start", programm.Ausgabe())
+                Assert.Contains("Server_Manager_Installer.Externdw.Button1_Click", programm.Ausgabe())
+                Assert.False(Directory.Exists(programm.Datei("")))
+            End Using
+        Finally
+            Befehl("ip netns delete installer-test")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LaufenderInstallerUpdaterOderServerManagerBeendet()
+        For Each name In {"Server_Manager_Installer", "Server_Manager_Updater", "Server_Manager"}
+            Dim ordner = NeuerOrdner()
+            File.Copy("/bin/sleep", Path.Combine(ordner, name))
+            Befehl("chmod +x " & Path.Combine(ordner, name))
+            Using anderes = Process.Start(Path.Combine(ordner, name), "60"), programm As New Programm()
+                programm.Klick(789, 560, 0)
+                Assert.True(Klicke("Fehler beim Starten", "OK", 20), name)
+                Assert.True(programm.Beendet(10), name)
+                Assert.False(Directory.Exists(programm.Datei("")), name)
+                anderes.Kill()
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SchliessenMitJaBeendet()
+        Using fensterverwaltung = Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False, .RedirectStandardError = True}), programm As New Programm()
+            Xdotool("search --onlyvisible --name ""Server_Manager Setup"" windowactivate --sync %1 key alt+F4")
+            Assert.True(Klicke("Setup abbrechen", "Ja"))
+            Assert.True(programm.Beendet(10))
+            fensterverwaltung.Kill()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeinstallierenLoeschtVerknuepfungUndOrdner()
+        Dim verknuepfung = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, "Server_Manager.lnk")
+        Directory.CreateDirectory(Path.GetDirectoryName(verknuepfung))
+        File.WriteAllText(verknuepfung, "")
+        Using programm As New Programm(installiert:=True)
+            programm.Klick(789, 560, 3000)
+            programm.Klick(507, 330, 500)
+            programm.Klick(772, 559, 0)
+            Assert.True(Klicke("^Deinstallieren$", "Ja"))
+            Assert.True(Klicke("^Server_Manager_Installer$", "OK"))
+            Assert.True(programm.Beendet(10))
+            Assert.False(Directory.Exists(programm.Datei("")))
+            Assert.False(File.Exists(verknuepfung))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InstallerSchliessenBeendetOhneZuLoeschen()
+        Using programm As New Programm(installiert:=True)
+            programm.Klick(789, 560, 3000)
+            programm.Klick(772, 559, 0)
+            Assert.True(programm.Beendet(10))
+            Assert.True(Directory.Exists(programm.Datei("")))
+        End Using
+    End Sub
+End Class
