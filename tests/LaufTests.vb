@@ -114,12 +114,18 @@ Public Class LaufTests
 
     <Fact>
     Public Sub SchliessenMitJaBeendet()
-        Using fensterverwaltung = Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False, .RedirectStandardError = True}), programm As New Programm()
-            Xdotool("search --onlyvisible --name ""Server_Manager Setup"" windowactivate --sync %1 key alt+F4")
-            Assert.True(Klicke("Setup abbrechen", "Ja"))
-            Assert.True(programm.Beendet(10))
+        Dim fensterverwaltung = Process.Start("openbox")
+        Try
+            Threading.Thread.Sleep(2000)
+            Using programm As New Programm()
+                Xdotool("search --onlyvisible --name ""Server_Manager Setup"" windowactivate --sync %1 key alt+F4")
+                Assert.True(Klicke("Setup abbrechen", "Ja"))
+                Assert.True(programm.Beendet(10))
+            End Using
+        Finally
             fensterverwaltung.Kill()
-        End Using
+            fensterverwaltung.WaitForExit()
+        End Try
     End Sub
 
     <Fact>
