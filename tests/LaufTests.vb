@@ -118,7 +118,7 @@ Public Class LaufTests
         Try
             Threading.Thread.Sleep(2000)
             Using programm As New Programm()
-                Xdotool("search --onlyvisible --name ""Server_Manager Setup"" windowactivate --sync %1 key alt+F4")
+                Befehl("wmctrl -c 'Server_Manager Setup'")
                 Assert.True(Klicke("Setup abbrechen", "Ja"))
                 Assert.True(programm.Beendet(10))
             End Using

@@ -88,12 +88,14 @@ Public Class SeitenTests
 
     <Fact>
     Public Sub SchliessenFragtUndNeinBehaeltDieSeite()
-        For Each seite As Form In {New Form1(), Seiten.Lizens, Seiten.Externdw, Seiten.Auswahl, Seiten.Version}
-            seite.Show()
-            Dim frage = Antworte("Setup abbrechen", "Nein")
-            seite.Close()
-            Assert.True(frage.Result, seite.Name)
-            Assert.True(seite.Visible, seite.Name)
-        Next
+        Using willkommen As New Form1()
+            For Each seite As Form In {willkommen, Seiten.Lizens, Seiten.Externdw, Seiten.Auswahl, Seiten.Version}
+                seite.Show()
+                Dim frage = Antworte("Setup abbrechen", "Nein")
+                seite.Close()
+                Assert.True(frage.Result, seite.Name)
+                Assert.True(seite.Visible, seite.Name)
+            Next
+        End Using
     End Sub
 End Class
