@@ -9,10 +9,6 @@ Public Class LaufTests
         End Using
     End Sub
 
-    Private Shared Sub Befehl(befehl As String)
-        Process.Start(New ProcessStartInfo("sh", "-c """ & befehl & """") With {.UseShellExecute = False}).WaitForExit()
-    End Sub
-
     ' Welcome, licence (accepted) and Auswahl, each with "Weiter".
     Private Shared Sub BisKomponenten(programm As Programm)
         programm.Klick(789, 560, 4000)
@@ -102,19 +98,23 @@ Public Class LaufTests
             Dim ordner = NeuerOrdner()
             File.Copy("/bin/sleep", Path.Combine(ordner, name))
             Befehl("chmod +x " & Path.Combine(ordner, name))
-            Using anderes = Process.Start(Path.Combine(ordner, name), "60"), programm As New Programm()
-                programm.Klick(789, 560, 0)
-                Assert.True(Klicke("Fehler beim Starten", "OK", 20), name)
-                Assert.True(programm.Beendet(10), name)
-                Assert.False(Directory.Exists(programm.Datei("")), name)
-                anderes.Kill()
-            End Using
+            Process.Start(New ProcessStartInfo(Path.Combine(ordner, name), "60") With {.UseShellExecute = False})
+            Try
+                Using programm As New Programm()
+                    programm.Klick(789, 560, 0)
+                    Assert.True(Klicke("Fehler beim Starten", "OK", 20), name)
+                    Assert.True(programm.Beendet(10), name)
+                    Assert.False(Directory.Exists(programm.Datei("")), name)
+                End Using
+            Finally
+                Befehl("pkill -f " & Path.Combine(ordner, name))
+            End Try
         Next
     End Sub
 
     <Fact>
     Public Sub SchliessenMitJaBeendet()
-        Dim fensterverwaltung = Process.Start("openbox")
+        Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False})
         Try
             Threading.Thread.Sleep(2000)
             Using programm As New Programm()
@@ -123,8 +123,7 @@ Public Class LaufTests
                 Assert.True(programm.Beendet(10))
             End Using
         Finally
-            fensterverwaltung.Kill()
-            fensterverwaltung.WaitForExit()
+            Befehl("pkill -x openbox")
         End Try
     End Sub
 

@@ -13,6 +13,8 @@ Friend Class Programm
         If installiert Then Directory.CreateDirectory(Datei(""))
         Dim befehl = "bash " & Path.Combine(Projekt, "stubs", "start") & " > " & Path.Combine(Ordner, "ausgabe.log") & " 2>&1"
         If netns IsNot Nothing Then befehl = "ip netns exec " & netns & " " & befehl
+        ' The shell notes its own process group (see Befehl).
+        befehl = "echo $$ > " & Path.Combine(Ordner, "gruppe") & "; exec " & befehl
         Dim info As New ProcessStartInfo("setsid", "sh -c """ & befehl & """") With {.UseShellExecute = False}
         info.EnvironmentVariables("RUN") = Ordner
         info.EnvironmentVariables("NOBUILD") = "1"
@@ -40,7 +42,8 @@ Friend Class Programm
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Process.Start("kill", "-9 -" & Start.Id).WaitForExit()
+        Dim gruppe = CInt(File.ReadAllText(Path.Combine(Ordner, "gruppe")).Trim())
+        If gruppe > 1 Then Process.Start(New ProcessStartInfo("kill", "-9 -- -" & gruppe) With {.UseShellExecute = False}).WaitForExit()
         Start.WaitForExit(5000)
     End Sub
 End Class

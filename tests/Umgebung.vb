@@ -39,7 +39,7 @@ Friend Module Umgebung
             File.WriteAllText(Path.Combine(served, "Versions.txt"), "1" & vbLf & "3" & vbLf & "2" & vbLf)
             Dim port = New Uri(Einstellungen.Downloadserver).Port
             Server = Process.Start(New ProcessStartInfo("sh", "-c 'exec python3 -m http.server --bind 127.0.0.1 " & port & " --directory " & served & " > /dev/null 2>&1'") With {.UseShellExecute = False})
-            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Server.Kill()
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Befehl("pkill -f 'http.server --bind 127.0.0.1 " & port & "'")
             For i = 1 To 50
                 Try
                     Call New WebClient().DownloadString(Einstellungen.Downloadserver & "Versions.txt")
@@ -78,6 +78,12 @@ Friend Module Umgebung
         Global.Server_Manager_Installer.My.MyProject.Application.Log.DefaultFileLogWriter.Flush()
         Return String.Concat(Directory.GetFiles(Installiert(lauf, ""), "install-log-*.log").Select(Function(f) File.ReadAllText(f)))
     End Function
+
+    ' Processes are stopped by name or by the group their shell noted, not through Process.Kill:
+    ' Mono's Process.Id of a child started through setsid was seen not to be its pid.
+    Public Sub Befehl(befehl As String)
+        Process.Start(New ProcessStartInfo("sh", "-c """ & befehl & """") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
 
     Public Function Xdotool(argumente As String, Optional sekunden As Integer = 10) As String
         Using p = Process.Start(New ProcessStartInfo("timeout", sekunden & " xdotool " & argumente) With {.UseShellExecute = False, .RedirectStandardOutput = True})
