@@ -79,8 +79,8 @@ Friend Module Umgebung
         Return String.Concat(Directory.GetFiles(Installiert(lauf, ""), "install-log-*.log").Select(Function(f) File.ReadAllText(f)))
     End Function
 
-    ' Processes are stopped by name or by the group their shell noted, not through Process.Kill:
-    ' Mono's Process.Id of a child started through setsid was seen not to be its pid.
+    ' Processes are stopped by name, or by the group their shell noted with "kill -9 -- -GROUP"
+    ' (without "--", procps kill reads "-1234" as the group -1: every process).
     Public Sub Befehl(befehl As String)
         Process.Start(New ProcessStartInfo("sh", "-c """ & befehl & """") With {.UseShellExecute = False}).WaitForExit()
     End Sub
