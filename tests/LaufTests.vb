@@ -118,8 +118,13 @@ Public Class LaufTests
         Try
             Threading.Thread.Sleep(2000)
             Using programm As New Programm()
-                Befehl("wmctrl -c 'Server_Manager Setup'")
-                Assert.True(Klicke("Setup abbrechen", "Ja"))
+                Dim gefragt = False
+                For versuch = 1 To 5
+                    Befehl("wmctrl -c 'Server_Manager Setup'")
+                    gefragt = Klicke("Setup abbrechen", "Ja", 5)
+                    If gefragt Then Exit For
+                Next
+                Assert.True(gefragt, Xdotool("search --onlyvisible --name . getwindowname %@"))
                 Assert.True(programm.Beendet(10))
             End Using
         Finally
