@@ -1,25 +1,20 @@
-Imports Microsoft.Win32
-
 ' Komponenten reads the .NET Framework release from the registry (Mono keeps its own registry files).
 Public Class KomponentenTests
     Implements IDisposable
+
+    ' The default instances belong to the test's thread; xunit may dispose on another one.
+    Private ReadOnly Formulare As Global.Server_Manager_Installer.My.MyProject.MyForms = Seiten
 
     Public Sub New()
         NeuerLauf()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Seiten.Version = Nothing
+        Formulare.Version = Nothing
     End Sub
 
     Private Shared Function Zeige(release As Integer?) As Komponenten
-        Using key = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32).CreateSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\")
-            If release.HasValue Then
-                key.SetValue("Release", release.Value)
-            Else
-                key.DeleteValue("Release", False)
-            End If
-        End Using
+        SetzeRelease(release)
         Dim seite As New Komponenten()
         seite.Show()
         Return seite

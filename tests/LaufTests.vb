@@ -1,14 +1,7 @@
 Imports System.IO
-Imports Microsoft.Win32
 
 ' The jobs that end the program, run as the built program in a child process.
 Public Class LaufTests
-    Private Shared Sub SetzeRelease(release As Integer)
-        Using key = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry32).CreateSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\")
-            key.SetValue("Release", release)
-        End Using
-    End Sub
-
     ' Welcome, licence (accepted) and Auswahl, each with "Weiter".
     Private Shared Sub BisKomponenten(programm As Programm)
         programm.Klick(789, 560, 4000)
@@ -60,10 +53,7 @@ Public Class LaufTests
     <Fact>
     Public Sub OhneVersionZeigtFehlerUndDannExterndw()
         SetzeRelease(394802)
-        Dim served = NeuerOrdner()
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(Projekt, "stubs", "server"), served)
-        File.WriteAllText(Path.Combine(served, "Versions.txt"), "")
-        Using programm As New Programm(served)
+        Using programm As New Programm(Bereitgestellt(""))
             BisKomponenten(programm)
             programm.Klick(441, 310, 500)
             programm.Klick(788, 557, 0)

@@ -6,13 +6,15 @@ Public Class SeitenTests
     Implements IDisposable
 
     Private ReadOnly Lauf As String = NeuerLauf()
+    ' The default instances belong to the test's thread; xunit may dispose on another one.
+    Private ReadOnly Formulare As Global.Server_Manager_Installer.My.MyProject.MyForms = Seiten
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Seiten.Lizens = Nothing
-        Seiten.Auswahl = Nothing
-        Seiten.Komponenten = Nothing
-        Seiten.Version = Nothing
-        Seiten.Externdw = Nothing
+        Formulare.Lizens = Nothing
+        Formulare.Auswahl = Nothing
+        Formulare.Komponenten = Nothing
+        Formulare.Version = Nothing
+        Formulare.Externdw = Nothing
     End Sub
 
     <Fact>

@@ -34,9 +34,7 @@ Friend Module Umgebung
                 Einstellungen(einstellung.Name) = einstellung.Value.ValueXml.InnerText
             Next
             If Einstellungen.Server <> "127.0.0.1" Then Throw New InvalidOperationException("app.config is not read")
-            Dim served = NeuerOrdner()
-            My.Computer.FileSystem.CopyDirectory(Path.Combine(Projekt, "stubs", "server"), served)
-            File.WriteAllText(Path.Combine(served, "Versions.txt"), "1" & vbLf & "3" & vbLf & "2" & vbLf)
+            Dim served = Bereitgestellt("1" & vbLf & "3" & vbLf & "2" & vbLf)
             Dim port = New Uri(Einstellungen.Downloadserver).Port
             Server = Process.Start(New ProcessStartInfo("sh", "-c 'exec python3 -m http.server --bind 127.0.0.1 " & port & " --directory " & served & " > /dev/null 2>&1'") With {.UseShellExecute = False})
             AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Befehl("pkill -f 'http.server --bind 127.0.0.1 " & port & "'")
@@ -57,6 +55,25 @@ Friend Module Umgebung
         log.CustomLocation = lauf
         Return lauf
     End Function
+
+    ' A copy of the stand-in's files with the given Versions.txt.
+    Public Function Bereitgestellt(versionen As String) As String
+        Dim served = NeuerOrdner()
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(Projekt, "stubs", "server"), served)
+        File.WriteAllText(Path.Combine(served, "Versions.txt"), versionen)
+        Return served
+    End Function
+
+    ' The .NET Framework release in Mono's registry, where Komponenten reads it; Nothing removes it.
+    Public Sub SetzeRelease(release As Integer?)
+        Using key = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32).CreateSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\")
+            If release.HasValue Then
+                key.SetValue("Release", release.Value)
+            Else
+                key.DeleteValue("Release", False)
+            End If
+        End Using
+    End Sub
 
     Public ReadOnly Property Einstellungen As Global.Server_Manager_Installer.My.MySettings
         Get
