@@ -88,7 +88,7 @@ Public Class LaufTests
             Dim ordner = NeuerOrdner()
             File.Copy("/bin/sleep", Path.Combine(ordner, name))
             Befehl("chmod +x " & Path.Combine(ordner, name))
-            Process.Start(New ProcessStartInfo(Path.Combine(ordner, name), "60") With {.UseShellExecute = False})
+            Dim anderes = Process.Start(New ProcessStartInfo(Path.Combine(ordner, name), "60") With {.UseShellExecute = False})
             Try
                 Using programm As New Programm()
                     programm.Klick(789, 560, 0)
@@ -97,14 +97,14 @@ Public Class LaufTests
                     Assert.False(Directory.Exists(programm.Datei("")), name)
                 End Using
             Finally
-                Befehl("pkill -f " & Path.Combine(ordner, name))
+                Beende(anderes)
             End Try
         Next
     End Sub
 
     <Fact>
     Public Sub SchliessenMitJaBeendet()
-        Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False})
+        Dim fensterverwaltung = Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False})
         Try
             Threading.Thread.Sleep(2000)
             Using programm As New Programm()
@@ -118,7 +118,7 @@ Public Class LaufTests
                 Assert.True(programm.Beendet(10))
             End Using
         Finally
-            Befehl("pkill -x openbox")
+            Beende(fensterverwaltung)
         End Try
     End Sub
 

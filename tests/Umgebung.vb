@@ -37,7 +37,7 @@ Friend Module Umgebung
             Dim served = Bereitgestellt("1" & vbLf & "3" & vbLf & "2" & vbLf)
             Dim port = New Uri(Einstellungen.Downloadserver).Port
             Server = Process.Start(New ProcessStartInfo("sh", "-c 'exec python3 -m http.server --bind 127.0.0.1 " & port & " --directory " & served & " > /dev/null 2>&1'") With {.UseShellExecute = False})
-            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Befehl("pkill -f 'http.server --bind 127.0.0.1 " & port & "'")
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Beende(Server)
             For i = 1 To 50
                 Try
                     Call New WebClient().DownloadString(Einstellungen.Downloadserver & "Versions.txt")
@@ -96,8 +96,13 @@ Friend Module Umgebung
         Return String.Concat(Directory.GetFiles(Installiert(lauf, ""), "install-log-*.log").Select(Function(f) File.ReadAllText(f)))
     End Function
 
-    ' Processes are stopped by name, or by the group their shell noted with "kill -9 -- -GROUP"
-    ' (without "--", procps kill reads "-1234" as the group -1: every process).
+    ' Stops a process this test started, by its id; a run is stopped by the group its shell noted
+    ' with "kill -9 -- -GROUP" (without "--", procps kill reads "-1234" as the group -1: every process).
+    Public Sub Beende(prozess As Process)
+        prozess.Kill()
+        prozess.WaitForExit()
+    End Sub
+
     Public Sub Befehl(befehl As String)
         Process.Start(New ProcessStartInfo("sh", "-c """ & befehl & """") With {.UseShellExecute = False}).WaitForExit()
     End Sub
