@@ -84,7 +84,16 @@ Public Class LaufTests
 
     <Fact>
     Public Sub LaufenderInstallerUpdaterOderServerManagerBeendet()
-        For Each name In {"Server_Manager_Installer", "Server_Manager_Updater", "Server_Manager"}
+        Using erster As New Programm(), zweiter As New Programm()
+            zweiter.Klick(789, 560, 0)
+            Assert.True(Klicke("Fehler beim Starten", "OK", 20))
+            Assert.True(zweiter.Beendet(10))
+            Assert.False(erster.Beendet(0))
+            Assert.False(Directory.Exists(zweiter.Datei("")))
+            erster.Klick(789, 560, 4000)
+            Assert.True(File.Exists(erster.Datei("EULA.txt")))
+        End Using
+        For Each name In {"Server_Manager_Updater", "Server_Manager"}
             Dim ordner = NeuerOrdner()
             File.Copy("/bin/sleep", Path.Combine(ordner, name))
             Befehl("chmod +x " & Path.Combine(ordner, name))

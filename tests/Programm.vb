@@ -19,10 +19,20 @@ Friend Class Programm
         info.EnvironmentVariables("RUN") = Ordner
         info.EnvironmentVariables("NOBUILD") = "1"
         If served IsNot Nothing Then info.EnvironmentVariables("SERVED") = served
+        ' Waits for a page beside those already open (another run's).
+        Dim offen = OffeneSeiten()
         Start = Process.Start(info)
-        Assert.NotEqual("", Xdotool("search --sync --onlyvisible --name ""Server_Manager Setup""", 60))
+        Dim bis = Date.Now.AddSeconds(60)
+        Do Until OffeneSeiten() > offen
+            Assert.True(Date.Now < bis, "no page opened")
+            Threading.Thread.Sleep(200)
+        Loop
         Threading.Thread.Sleep(1500)
     End Sub
+
+    Private Shared Function OffeneSeiten() As Integer
+        Return Xdotool("search --onlyvisible --name ""Server_Manager Setup""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+    End Function
 
     Public Function Datei(name As String) As String
         Return Installiert(Ordner, name)
