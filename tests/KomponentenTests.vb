@@ -11,6 +11,8 @@ Public Class KomponentenTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Formulare.Version = Nothing
+        ' Hands the closed windows to the X server (see SeitenTests).
+        Application.DoEvents()
     End Sub
 
     Private Shared Function Zeige(release As Integer?) As Komponenten

@@ -15,6 +15,9 @@ Public Class SeitenTests
         Formulare.Komponenten = Nothing
         Formulare.Version = Nothing
         Formulare.Externdw = Nothing
+        ' Mono sends the closed windows to the X server only when it next reads its events; until
+        ' then they stay on the screen that the next tests read.
+        Application.DoEvents()
     End Sub
 
     <Fact>
