@@ -149,6 +149,27 @@ Public Class LaufTests
     End Sub
 
     <Fact>
+    Public Sub DeinstallierenOhneOrdnerLoeschtDenUpdaterUndMeldetDenFehler()
+        ' The program's own path: Mono has no Startup folder, so it is "/Server_Manager_Updater.exe".
+        Dim updater = Environment.GetFolderPath(Environment.SpecialFolder.Startup) + "/Server_Manager_Updater.exe"
+        File.WriteAllText(updater, "")
+        Try
+            Using programm As New Programm(installiert:=True)
+                programm.Klick(789, 560, 3000)
+                programm.Klick(507, 330, 500)
+                Directory.Delete(programm.Datei(""), True)
+                programm.Klick(772, 559, 0)
+                Assert.True(Klicke("^Deinstallieren$", "Ja"))
+                Assert.True(Klicke("^Server_Manager_Installer$", "OK"))
+                Assert.True(programm.Beendet(10))
+                Assert.False(File.Exists(updater))
+            End Using
+        Finally
+            File.Delete(updater)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InstallerSchliessenBeendetOhneZuLoeschen()
         Using programm As New Programm(installiert:=True)
             programm.Klick(789, 560, 3000)
