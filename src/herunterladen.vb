@@ -46,6 +46,7 @@ Public Class Herunterladen
     Public ZielOrdner As String
     Public Zähler As Integer
     Public Zähler2 As Integer = 0
+    Private Downloadfehler As Exception
 
     Function GetMD5FromString(ByVal sText As String) As String
         Dim md5 As New System.Security.Cryptography.MD5CryptoServiceProvider
@@ -540,9 +541,15 @@ Public Class Herunterladen
     End Sub
 
     Public Sub Fehler(ByVal MSG As String, ByVal Sektion As String, ByVal dateilmsg As String)
+        ' The install tasks call this from pool threads; the error and Externdw are shown on the page's thread.
+        If InvokeRequired Then
+            Invoke(New Action(Of String, String, String)(AddressOf Fehler), MSG, Sektion, dateilmsg)
+            Return
+        End If
         MsgBox("           Fehler beim Installieren!               " + vbNewLine + vbNewLine + "    Beim Installieren des Updates ist ein kritischer Fehler beim " & Sektion & " aufgetreten! " & vbNewLine & "Durch diesen Fehler kann das Installieren nicht fertigestellt werden! " & vbNewLine & vbNewLine & "Fehler Nachricht: " & MSG & vbNewLine & "Exakter Fehler: " & dateilmsg & vbNewLine & "Aufgetreten in: " & Sektion & vbNewLine & vbNewLine & "Du kannst Probieren den Installer nochmal zu starten" & vbNewLine & vbNewLine & "Oder Alternativ auch über andere hoster downloaden" & vbNewLine & "Schließe dafür einfach diese Nachricht mit ok" & vbNewLine & vbNewLine & " Zum beeserne Fehler Überblick findest du hier einen Log: (C:/Server_Manager/install-log-" & My.Settings.Format & ")", MsgBoxStyle.Critical, "Fehler beim Updaten")
         Me.Hide()
-        Application.Run(Externdw)
+        ' Modal, so the caller waits here: Externdw ends the program whatever the user picks.
+        Externdw.ShowDialog()
     End Sub
     Public Sub Fortschritt(ByVal e As Integer, Status As String)
         ' The install tasks call this from pool threads; the page is updated on its own thread.
@@ -619,6 +626,10 @@ Public Class Herunterladen
         Await Task.Run(AddressOf LadeSetupdaten)
 
         Await Task.Run(AddressOf Überprüfen)
+        If Downloadfehler IsNot Nothing Then
+            My.Application.Log.WriteEntry("Download fehlgeschlagen! " & Downloadfehler.Message, TraceEventType.Critical, 1)
+            Fehler("Fehler beim Herunterladen der Installations datein!", "Herunterladen der Programm datein", Downloadfehler.Message)
+        End If
         My.Application.Log.WriteEntry("Tasks wurden durchlaufen schließe ab   ", TraceEventType.Information, 1)
 
 
@@ -691,7 +702,15 @@ Public Class Herunterladen
     End Sub
 
     Private Sub wx_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles wx.DownloadFileCompleted
+        ' Raised on a pool thread after the waiting task has gone on; a failed download is kept for Herunterladen_Load.
+        If InvokeRequired Then
+            BeginInvoke(New System.ComponentModel.AsyncCompletedEventHandler(AddressOf wx_DownloadFileCompleted), sender, e)
+            Return
+        End If
         ProgressBar2.Value = 0
+        If e.Error IsNot Nothing Then
+            Downloadfehler = e.Error
+        End If
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

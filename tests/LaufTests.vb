@@ -65,6 +65,29 @@ Public Class LaufTests
         End Using
     End Sub
 
+    ' A file the server lacks, and a blank line in Setup.Structur (an error raised on an install task).
+    <Fact>
+    Public Sub FehlgeschlagenerDownloadZeigtFehlerUndDannExterndw()
+        SetzeRelease(394802)
+        Dim fehlt = Bereitgestellt("1" & vbLf & "2" & vbLf)
+        File.AppendAllText(Path.Combine(fehlt, "2", "reguierd.REQ"), "Fehlt.txt" & vbLf)
+        Dim leerzeile = Bereitgestellt("1" & vbLf & "2" & vbLf)
+        File.WriteAllText(Path.Combine(leerzeile, "2", "Setup.Structur"), "Setup.ini" & vbLf & vbLf & "Bilder/Logo.txt" & vbLf)
+        For Each served In {fehlt, leerzeile}
+            Using programm As New Programm(served)
+                BisKomponenten(programm)
+                programm.Klick(788, 557, 3000)
+                programm.Klick(780, 559, 0)
+                If served = fehlt Then Assert.True(Klicke("Schl.*sseldatei Falsch", "Ja", 60))
+                Assert.True(Klicke("Fehler beim Updaten", "OK", 60), served)
+                Threading.Thread.Sleep(2000)
+                programm.Klick(769, 557)
+                Assert.Contains("Server_Manager_Installer.Externdw.Button1_Click", programm.Ausgabe())
+                Assert.DoesNotContain("Installation abgeschlossen", LogText(programm.Ordner))
+            End Using
+        Next
+    End Sub
+
     <Fact>
     Public Sub UnerreichbarerServerZeigtExterndwDerDieAdresseOeffnet()
         Befehl("ip netns add installer-test && ip netns exec installer-test ip link set lo up && ip netns exec installer-test sysctl -q -w net.ipv4.icmp_echo_ignore_all=1")
