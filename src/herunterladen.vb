@@ -194,7 +194,7 @@ Public Class Herunterladen
             Do While wx.IsBusy = True
             Loop
         Catch ex As Exception
-
+            Fortschritt(ProgressBar1.Value, "Fehler beim Installieren! Ordner")
         End Try
         Try
             Dim dwnld As String = My.Settings.Datenserver & "MinecraftServer_Versionen.txt"
@@ -204,6 +204,7 @@ Public Class Herunterladen
             Do While w1.IsBusy = True
             Loop
         Catch
+            Fortschritt(ProgressBar1.Value, "Fehler beim Installieren! Ordner")
         End Try
         Try
             Dim dwnld As String = My.Settings.Datenserver & "Spigot_Versionen.txt"
@@ -269,8 +270,8 @@ Public Class Herunterladen
             My.Application.Log.DefaultFileLogWriter.AutoFlush = True
             My.Application.Log.WriteEntry("Starte Task: Herunterladen der Spigot daten", TraceEventType.Information, 1)
             Dim Zähler2 As Integer = 0
-            Do
-                Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Spigot_Versionen.txt")
+            Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Spigot_Versionen.txt")
+            Do While Zähler2 < RegelSpigot.Length
                 Dim I As String = RegelSpigot(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "spigot-" & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "spigot-" & I & ".jar"
@@ -286,7 +287,7 @@ Public Class Herunterladen
                     My.Application.Log.WriteEntry("Ungültiger Versionseintrag übersprungen: " & I, TraceEventType.Warning, 1)
                 End If
                 Zähler2 = Zähler2 + 1
-            Loop Until Zähler2 > 500
+            Loop
         Catch ex As Exception
             Fortschritt(ProgressBar1.Value, "Fehler beim Installieren! OfflinePacketspigot")
         End Try
@@ -298,8 +299,8 @@ Public Class Herunterladen
             My.Application.Log.DefaultFileLogWriter.AutoFlush = True
             My.Application.Log.WriteEntry("Starte Task: Herunterladen der MC-Froge daten", TraceEventType.Information, 1)
             Dim Zähler2 As Integer = 0
-            Do
-                Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Forge_Versionen.txt")
+            Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Forge_Versionen.txt")
+            Do While Zähler2 < RegelSpigot.Length
                 Dim I As String = RegelSpigot(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "forge-" & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "forge-" & I & ".jar"
@@ -315,7 +316,7 @@ Public Class Herunterladen
                     My.Application.Log.WriteEntry("Ungültiger Versionseintrag übersprungen: " & I, TraceEventType.Warning, 1)
                 End If
                 Zähler2 = Zähler2 + 1
-            Loop Until Zähler2 > 500
+            Loop
         Catch ex As Exception
             Fortschritt(ProgressBar1.Value, "Fehler beim Installieren! OfflinePacketspigot")
         End Try
@@ -326,8 +327,8 @@ Public Class Herunterladen
         My.Application.Log.WriteEntry("Starte Task: Herunterladen der MC-Server daten", TraceEventType.Information, 1)
         Try
             Dim Zähler2 As Integer = 0
-            Do
-                Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "MinecraftServer_Versionen.txt")
+            Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "MinecraftServer_Versionen.txt")
+            Do While Zähler2 < RegelSpigot.Length
                 Dim I As String = RegelSpigot(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "minecraft_server." & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "minecraft_server." & I & ".jar"
@@ -343,7 +344,7 @@ Public Class Herunterladen
                     My.Application.Log.WriteEntry("Ungültiger Versionseintrag übersprungen: " & I, TraceEventType.Warning, 1)
                 End If
                 Zähler2 = Zähler2 + 1
-            Loop Until Zähler2 > 500
+            Loop
         Catch ex As Exception
             Fortschritt(ProgressBar1.Value, "Fehler beim Installieren! OfflinePacketspigot")
         End Try
