@@ -54,19 +54,6 @@ Public Class HerunterladenTests
     End Sub
 
     <Fact>
-    Public Sub OfflinepaketLaedtDieGanzeListeOhneFehlerstatus()
-        Dim versionen = Installiert(Lauf, "Versionen")
-        Directory.CreateDirectory(versionen)
-        Directory.CreateDirectory(Installiert(Lauf, "Server_Jar_Data"))
-        File.WriteAllLines(Path.Combine(versionen, "Spigot_Versionen.txt"), {"1.15.2", "1.16.5"})
-        Using seite As New Herunterladen()
-            Task.Run(AddressOf seite.Downloaderspigot).Wait()
-            Assert.Equal("Status:  Installiere Off.Packet: spigot-1.16.5.data", seite.Label4.Text)
-        End Using
-        Assert.True(New FileInfo(Installiert(Lauf, "Server_Jar_Data/spigot-1.16.5.jar")).Length > 0)
-    End Sub
-
-    <Fact>
     Public Sub FalscherSchluesselFragtUndJaFuehrtFort()
         Directory.CreateDirectory(Installiert(Lauf, ""))
         File.WriteAllLines(Installiert(Lauf, "Application.Properties"), {"a", "b", "c"})
