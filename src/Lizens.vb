@@ -12,9 +12,9 @@ Public Class Lizens
             MkDir("C:/Server_Manager")
         End If
         Try
-        Dim quelldatei3 As String = My.Settings.EULA
-        Dim zieldatei3 As String = "C:/Server_Manager\" & "EULA.txt"
-        w9.DownloadFile(New Uri(quelldatei3), zieldatei3)
+        Dim quelldatei As String = My.Settings.EULA
+        Dim zieldatei As String = "C:/Server_Manager\" & "EULA.txt"
+        w9.DownloadFile(New Uri(quelldatei), zieldatei)
         Catch
             ' Mono leaves the empty file of a failed download behind; without it the fallback shows.
             IO.File.Delete("C:/Server_Manager/EULA.txt")

@@ -40,7 +40,7 @@ Public Class Herunterladen
     Private WithEvents wx2 As New WebClient
     Private WithEvents w1 As New WebClient
     Private WithEvents w2 As New WebClient
-    Public L As String
+    Public FTPCPasswort As String
     Public ZeilOrdner As String
     Public zähleroffl As Integer = 0
     Public ZielOrdner As String
@@ -71,7 +71,7 @@ Public Class Herunterladen
     End Function
     Function CheckIfFtpFileExists(fileUri As String) As Boolean
         Dim request As FtpWebRequest = DirectCast(WebRequest.Create(fileUri), FtpWebRequest)
-        request.Credentials = New NetworkCredential(My.Settings.FTPCBenutzer, L)
+        request.Credentials = New NetworkCredential(My.Settings.FTPCBenutzer, FTPCPasswort)
         request.Method = WebRequestMethods.Ftp.GetFileSize
 
         Try
@@ -299,9 +299,9 @@ Public Class Herunterladen
             My.Application.Log.DefaultFileLogWriter.AutoFlush = True
             My.Application.Log.WriteEntry("Starte Task: Herunterladen der MC-Froge daten", TraceEventType.Information, 1)
             Dim Zähler2 As Integer = 0
-            Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Forge_Versionen.txt")
-            Do While Zähler2 < RegelSpigot.Length
-                Dim I As String = RegelSpigot(Zähler2)
+            Dim RegelForge() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "Forge_Versionen.txt")
+            Do While Zähler2 < RegelForge.Length
+                Dim I As String = RegelForge(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "forge-" & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "forge-" & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
@@ -327,9 +327,9 @@ Public Class Herunterladen
         My.Application.Log.WriteEntry("Starte Task: Herunterladen der MC-Server daten", TraceEventType.Information, 1)
         Try
             Dim Zähler2 As Integer = 0
-            Dim RegelSpigot() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "MinecraftServer_Versionen.txt")
-            Do While Zähler2 < RegelSpigot.Length
-                Dim I As String = RegelSpigot(Zähler2)
+            Dim RegelMC() As String = System.IO.File.ReadAllLines("C:/Server_Manager" & "\Versionen\" & "MinecraftServer_Versionen.txt")
+            Do While Zähler2 < RegelMC.Length
+                Dim I As String = RegelMC(Zähler2)
                 Dim dwnld As String = My.Settings.Datenserver & "Server_Jar_Data/" & "minecraft_server." & I & ".jar"
                 Dim svdto As String = "C:/Server_Manager" & "/Server_Jar_Data/" & "minecraft_server." & I & ".jar"
                 If IstImOrdner("C:/Server_Manager/Server_Jar_Data", svdto) Then
@@ -446,8 +446,7 @@ Public Class Herunterladen
         End Try
     End Sub
     Private Sub LadeSetupdaten()
-        Dim Deamon As String = My.Settings.Format
-        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & Deamon & ""
+        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & My.Settings.Format & ""
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
         Try
             If My.Computer.FileSystem.FileExists("C:/Server_Manager/Setup.Structur") = False Then
@@ -511,8 +510,7 @@ Public Class Herunterladen
 
     End Sub
     Private Sub Überprüfen()
-        Dim Deamon As String = My.Settings.Format
-        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & Deamon & ""
+        My.Application.Log.DefaultFileLogWriter.BaseFileName = "C:/Server_Manager/install-log-" & My.Settings.Format & ""
         My.Application.Log.DefaultFileLogWriter.AutoFlush = True
         Try
             Dim RegelAP() As String = IO.File.ReadAllLines("C:\Server_Manager\Application.Properties")
@@ -552,17 +550,17 @@ Public Class Herunterladen
         ' Modal, so the caller waits here: Externdw ends the program whatever the user picks.
         Externdw.ShowDialog()
     End Sub
-    Public Sub Fortschritt(ByVal e As Integer, Status As String)
+    Public Sub Fortschritt(ByVal Wert As Integer, Status As String)
         ' The install tasks call this from pool threads; the page is updated on its own thread.
         If InvokeRequired Then
-            Invoke(New Action(Of Integer, String)(AddressOf Fortschritt), e, Status)
+            Invoke(New Action(Of Integer, String)(AddressOf Fortschritt), Wert, Status)
             Return
         End If
 
-        If e > ProgressBar1.Maximum Then
+        If Wert > ProgressBar1.Maximum Then
             ProgressBar1.Value = ProgressBar1.Maximum
         Else
-            ProgressBar1.Value = e
+            ProgressBar1.Value = Wert
         End If
         If ProgressBar1.Maximum = 0 Then
             ProgressBar1.Maximum = 1
@@ -600,9 +598,9 @@ Public Class Herunterladen
             Try
                 Dim Zähler As Integer = 0
                 Do
-                    Dim RegelNummer8 As Integer = RegelNummer(Zähler)
+                    Dim Versionsnummer As Integer = RegelNummer(Zähler)
                     Dim RegelNummer9 As Integer = ZielOrdner
-                    If RegelNummer8 > ZielOrdner Then
+                    If Versionsnummer > ZielOrdner Then
                         ZielOrdner = RegelNummer(Zähler)
                     End If
                     Zähler = Zähler + 1
