@@ -28,8 +28,7 @@ Public Class Externdw
     End Sub
 
     Private Sub Externdw_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim result As MsgBoxResult = MsgBoxResult.Yes
-        result = MsgBox("Willst du das Setup wirklich abbrechen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Setup abbrechen")
+        Dim result As MsgBoxResult = MsgBox("Willst du das Setup wirklich abbrechen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Setup abbrechen")
 
         If result = MsgBoxResult.Yes Then
             End

@@ -19,7 +19,7 @@ Public Class Form1
 
         Dim Z = 0
         For Each FPro As Process In Process.GetProcesses
-            If FPro.ProcessName.ToString = "Server_Manager_Installer" Then
+            If FPro.ProcessName = "Server_Manager_Installer" Then
                 Z = Z + 1
             End If
             ' The running installer counts itself once, so only a second match means another
@@ -28,11 +28,11 @@ Public Class Form1
                 MsgBox("Der Installer wird bereits ausgeführt!", MsgBoxStyle.Critical, "Fehler beim Starten")
                 End
             End If
-            If FPro.ProcessName.ToString = "Server_Manager_Updater" Then
+            If FPro.ProcessName = "Server_Manager_Updater" Then
                 MsgBox("Du kannst das Programm nicht starten wenn der Updater Ausgeführt wird!", MsgBoxStyle.Critical, "Fehler beim Starten")
                 End
             End If
-            If FPro.ProcessName.ToString = "Server_Manager" Then
+            If FPro.ProcessName = "Server_Manager" Then
                 MsgBox("Die Anwendung Server_manager wird bereits ausgeführt", MsgBoxStyle.Critical, "Fehler beim Starten")
                 End
             End If

@@ -370,8 +370,7 @@ Public Class Herunterladen
             Catch ex As Exception
 
             End Try
-            Dim ZFortschritt As Integer = 0
-            Fortschritt(ZFortschritt, "Empfange Installations datein")
+            Fortschritt(0, "Empfange Installations datein")
             My.Application.Log.WriteEntry("Datein Empfangen: " & Zähler / 5 & "", TraceEventType.Information, 1)
         Catch ex As Exception
             Fehler("Fehler beim empfangen der Installations datein", "Empfangen der Installationsdatein", ex.Message)
@@ -466,7 +465,6 @@ Public Class Herunterladen
                     Dim Zeile As String = RegelNummer(Zähler)
 
                     Try
-                        Dim URLDATEI As String = Zeile
                         Dim SaveTo As String = "C:/Server_Manager/Setup daten/" & Zeile & ""
                         If IstImOrdner("C:/Server_Manager/Setup daten", SaveTo) Then
                             Dim OrdnerDatei As String
@@ -481,11 +479,11 @@ Public Class Herunterladen
 
                             End Try
 
-                            Dim downlad As String = My.Settings.Downloadserver & ZielOrdner & "" & "/Setup daten/" & URLDATEI
+                            Dim downlad As String = My.Settings.Downloadserver & ZielOrdner & "" & "/Setup daten/" & Zeile
                             wx.DownloadFileAsync(New Uri(downlad), SaveTo)
 
                             My.Application.Log.WriteEntry("Download Auftrag an Weblient gegeben: " & Zeile & "", TraceEventType.Information, 2)
-                            Fortschritt(ProgressBar1.Value.ToString + 1, "Installiere " & Zeile.Remove(Zeile.Length - 4) & "")
+                            Fortschritt(ProgressBar1.Value + 1, "Installiere " & Zeile.Remove(Zeile.Length - 4) & "")
 
                             Do While wx.IsBusy = True
                             Loop
@@ -585,8 +583,6 @@ Public Class Herunterladen
             ZielOrdner = Version.ListBox1.SelectedItem.ToString
             My.Application.Log.WriteEntry("Setze Version auf " & Version.ListBox1.SelectedItem.ToString & "   Data source ist listbox    ", TraceEventType.Information, 1)
         Else
-            Dim überprüfenUltieof As Boolean = False
-            Dim überprüfuenminstand As Integer = 0
             ZielOrdner = "0"
             Dim dwnld As String = My.Settings.Downloadserver & "Versions.txt"
             Dim svdto As String = "C:/Server_Manager/Vs.sm_man"
@@ -599,7 +595,6 @@ Public Class Herunterladen
                 Dim Zähler As Integer = 0
                 Do
                     Dim Versionsnummer As Integer = RegelNummer(Zähler)
-                    Dim RegelNummer9 As Integer = ZielOrdner
                     If Versionsnummer > ZielOrdner Then
                         ZielOrdner = RegelNummer(Zähler)
                     End If
