@@ -1,6 +1,6 @@
 Imports System.IO
 
-' The jobs that end the program, run as the built program in a child process.
+' The paths through the wizard that end the program, run as the built program in a child process.
 Public Class LaufTests
     ' Welcome, licence (accepted) and Auswahl, each with "Weiter".
     Private Shared Sub BisKomponenten(programm As Programm)

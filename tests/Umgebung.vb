@@ -4,7 +4,7 @@ Imports System.Net
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' What the tests share: the stand-in server that app.config points at, a run folder that stands
-' for drive C:, and xdotool, which answers the dialogs the jobs raise as a user would.
+' for drive C:, and xdotool, which answers the dialogs the pages raise as a user would.
 Friend Module Umgebung
     Public ReadOnly Projekt As String = FindeProjekt()
     Private Server As Process
